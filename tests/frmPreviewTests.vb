@@ -1,0 +1,53 @@
+Public Class frmPreviewTests
+
+    <Fact>
+    Public Sub StartShowsTheSampleLines()
+        Using form As New frmPreview
+            form.Show()
+            Assert.Equal({"Test nama ", "test line 2"}, form.RichTextBox1.Lines)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintMakesAPdfWithHeaderAndName()
+        Dim folder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim before As String() = If(Directory.Exists(folder), Directory.GetFiles(folder), New String() {})
+        Dim photo As String = Path.Combine(Path.GetTempPath(), "mykad-photo.png")
+        Using bitmap As New Bitmap(60, 80)
+            bitmap.SetResolution(96, 96)
+            bitmap.Save(photo, Imaging.ImageFormat.Png)
+        End Using
+
+        Using form As New frmPreview
+            form.Show()
+            form.TextBox1.Text = "Siti Aminah"
+            form.PictureBox1.Image = Image.FromFile(photo)
+            form.PrintDocument1.Print()
+        End Using
+
+        Dim text As String = Nothing
+        Dim deadline As Date = Date.Now.AddSeconds(60)
+        Do While text Is Nothing AndAlso Date.Now < deadline
+            Threading.Thread.Sleep(500)
+            If Directory.Exists(folder) Then
+                For Each pdf As String In Directory.GetFiles(folder).Except(before)
+                    text = PdfText(pdf)
+                Next
+            End If
+        Loop
+        Assert.NotNull(text)
+        Assert.Contains("CIVIC AUTHORITY", text)
+        Assert.Contains("MyKad Information", text)
+        Assert.Contains("Name : Siti Aminah", text)
+    End Sub
+
+    ' The text of a PDF, or Nothing while the printer is still writing it.
+    Private Shared Function PdfText(pdf As String) As String
+        Dim info As New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using process As Process = Process.Start(info)
+            Dim text As String = process.StandardOutput.ReadToEnd()
+            process.WaitForExit()
+            Return If(process.ExitCode = 0, text, Nothing)
+        End Using
+    End Function
+End Class
