@@ -2,10 +2,20 @@ Public Class frmPreviewTests
 
     <Fact>
     Public Sub StartShowsTheSampleLines()
-        Using form As New frmPreview
-            form.Show()
-            Assert.Equal({"Test nama ", "test line 2"}, form.RichTextBox1.Lines)
+        ' Runs the program as its start does; a timer reads the main form, then closes it.
+        Dim app As WindowsApplication1.My.MyApplication = WindowsApplication1.My.MyProject.Application
+        Dim lines As String() = Nothing
+        Using timer As New Windows.Forms.Timer With {.Interval = 500}
+            AddHandler timer.Tick, Sub()
+                                       timer.Stop()
+                                       Dim form As frmPreview = app.OpenForms.OfType(Of frmPreview)().Single()
+                                       lines = form.RichTextBox1.Lines
+                                       form.Close()
+                                   End Sub
+            timer.Start()
+            app.Run(New String() {})
         End Using
+        Assert.Equal({"Test nama ", "test line 2"}, lines)
     End Sub
 
     <Fact>
