@@ -32,6 +32,7 @@ Partial Class frmPreview
         Me.PrintDialog1 = New System.Windows.Forms.PrintDialog
         Me.PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox
+        Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -118,4 +119,5 @@ Partial Class frmPreview
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
     Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
     Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
 End Class
