@@ -50,6 +50,7 @@ Public Class frmPreview
         Dim str As String
 
         str = "CIVIC AUTHORITY"
+        myFont.Dispose()
         myFont = New Font("Verdana", 18, FontStyle.Bold, GraphicsUnit.Point)
         e.Graphics.DrawString(str, myFont, Brushes.Black, leftMargin, topMargin)
 
@@ -59,7 +60,8 @@ Public Class frmPreview
         e.Graphics.DrawString("APTS & APS", textFont, Brushes.Black, leftMargin, topMargin)
         topMargin += lineHeight
 
-        e.Graphics.DrawString("Printed : " & System.DateTime.Now.ToString(), New Font("Arial", 10, FontStyle.Italic), Brushes.Black, leftMargin, topMargin)
+        Dim dateFont As New Font("Arial", 10, FontStyle.Italic)
+        e.Graphics.DrawString("Printed : " & System.DateTime.Now.ToString(), dateFont, Brushes.Black, leftMargin, topMargin)
         topMargin += lineHeight
         e.Graphics.DrawLine(pn, leftMargin, topMargin, e.MarginBounds.Right - 100, topMargin)
         topMargin += lineHeight
@@ -100,6 +102,12 @@ Public Class frmPreview
         b += charFitted
         e.HasMorePages = False
         b = 0
+
+        myFont.Dispose()
+        dateFont.Dispose()
+        textFont.Dispose()
+        pn.Dispose()
+        fmt.Dispose()
 
     End Sub
 
