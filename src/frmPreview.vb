@@ -81,7 +81,7 @@ Public Class frmPreview
         pt.X = (e.PageBounds.Width - imageSize.Width) / 2
         pt.Y = topMargin
         e.Graphics.DrawImage(img, pt)
-        topMargin += img.Height
+        topMargin += CInt(imageSize.Height)
         topMargin += lineHeight
         topMargin += lineHeight
         Dim intBuilder As String = TextBox1.Text
