@@ -14,7 +14,7 @@ Public Class frmPreview
         RichTextBox1.Text = "Test nama " & vbNewLine & "test line 2"
     End Sub
 
-    Dim b As Integer
+    Dim charsPrinted As Integer
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
@@ -94,14 +94,14 @@ Public Class frmPreview
         Dim charFitted As Integer
         Dim linesFilled As Integer
 
-        ' Mid is 1-based, so b + 1 starts at the first character not yet printed.
-        e.Graphics.MeasureString(Mid(RichTextBox1.Text, b + 1), myFont, New SizeF(width, height), fmt, charFitted, linesFilled)
+        ' Mid is 1-based, so charsPrinted + 1 starts at the first character not yet printed.
+        e.Graphics.MeasureString(Mid(RichTextBox1.Text, charsPrinted + 1), myFont, New SizeF(width, height), fmt, charFitted, linesFilled)
 
-        ' Only one page is ever printed, and b goes back to zero so the next print starts from the
-        ' beginning of the text.
-        b += charFitted
+        ' Only one page is ever printed, and charsPrinted goes back to zero so the next print starts
+        ' from the beginning of the text.
+        charsPrinted += charFitted
         e.HasMorePages = False
-        b = 0
+        charsPrinted = 0
 
         myFont.Dispose()
         dateFont.Dispose()
