@@ -84,7 +84,6 @@ Public Class frmPreview
         topMargin += CInt(imageSize.Height)
         topMargin += lineHeight
         topMargin += lineHeight
-        Dim intBuilder As String = TextBox1.Text
 
         e.Graphics.DrawString("Name : " & TextBox1.Text, textFont, Brushes.Black, leftMargin, topMargin, fmt)
         topMargin += lineHeight
