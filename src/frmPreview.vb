@@ -47,12 +47,10 @@ Public Class frmPreview
 
         Dim rectPrintingArea As New RectangleF(lm, tm, width, height)
         Dim fmt As New StringFormat(StringFormatFlags.LineLimit)
-        Dim str As String
 
-        str = "CIVIC AUTHORITY"
         myFont.Dispose()
         myFont = New Font("Verdana", 18, FontStyle.Bold, GraphicsUnit.Point)
-        e.Graphics.DrawString(str, myFont, Brushes.Black, leftMargin, topMargin)
+        e.Graphics.DrawString("CIVIC AUTHORITY", myFont, Brushes.Black, leftMargin, topMargin)
 
         ' Steps down by the height of the 18-point bold header font, since myFont was replaced
         ' above.
