@@ -22,8 +22,6 @@ Public Class frmPreview
         Dim ps As PageSettings = PrintDocument1.DefaultPageSettings
         Dim height As Integer = ps.PaperSize.Height - ps.Margins.Top - ps.Margins.Bottom
         Dim width As Integer = ps.PaperSize.Width - ps.Margins.Left - ps.Margins.Right
-        Dim lm As Integer = ps.Margins.Left
-        Dim tm As Integer = ps.Margins.Top
         ps = Nothing
 
         ' PaperSize is given in portrait, so width and height are swapped to match a landscape
@@ -45,7 +43,6 @@ Public Class frmPreview
         ' Calculate the number of lines per page
         Dim linePerPage As Integer = CInt(height / myFont.Height)
 
-        Dim rectPrintingArea As New RectangleF(lm, tm, width, height)
         Dim fmt As New StringFormat(StringFormatFlags.LineLimit)
 
         myFont.Dispose()
